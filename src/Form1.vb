@@ -1241,7 +1241,7 @@ Public Class Form1
                 ' saves settings and exits.
                 exiting(True)
             Else
-                If objSetting.setWaitDis = True Then
+                If WaitDisToolStripMenuItem.Checked Then
                     ' Second phase of a reset: test with bolWaited True rebuilds the control held
                     ' in DWB and closes the wait screen.
                     test(DWB, True)
