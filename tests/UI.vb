@@ -32,6 +32,12 @@ Friend Module UI
         Next
     End Sub
 
+    ''' <summary>How many answers no modal form has taken; forgets them.</summary>
+    Friend Function Unanswered() As Integer
+        Unanswered = answers.Count
+        answers.Clear()
+    End Function
+
     ''' <summary>Pumps messages until cond holds or ms have passed; returns cond.</summary>
     Friend Function Pump(ByVal ms As Integer, Optional ByVal cond As Func(Of Boolean) = Nothing) As Boolean
         Dim t = Date.Now.AddMilliseconds(ms)
@@ -49,6 +55,7 @@ Friend Module UI
         Dim dir = Environment.GetEnvironmentVariable("XDG_DATA_HOME")
         If Not keep AndAlso Directory.Exists(dir) Then Directory.Delete(dir, True)
         Shown.Clear()
+        Unanswered()
         ' Form1's shared fields outlive a form; a new process starts with these.
         Form1.wb2url = "http://" : Form1.wb3url = "http://" : Form1.wb4url = "http://" : Form1.wb5url = "http://"
         Form1.wb2title = Nothing : Form1.wb3title = Nothing : Form1.wb4title = Nothing : Form1.wb5title = Nothing
@@ -57,6 +64,18 @@ Friend Module UI
         frm.Show()
         Pump(300)
         Return frm
+    End Function
+
+    ''' <summary>Writes html into a page file of its own and returns the page's address.</summary>
+    Friend Function Page(ByVal html As String) As String
+        Dim file = Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString("N") & ".html")
+        IO.File.WriteAllText(file, html)
+        Return New Uri(file).AbsoluteUri
+    End Function
+
+    ''' <summary>Pumps until the status label names url, as the engine reports a finished load.</summary>
+    Friend Function Loaded(ByVal status As Label, ByVal url As String) As Boolean
+        Return Pump(10000, Function() status.Text.Contains(url))
     End Function
 
 End Module
