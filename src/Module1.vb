@@ -60,6 +60,7 @@ Public Module Module1
             Dim CONFDIR As String = System.Environment.GetEnvironmentVariable("USERPROFILE") & "\Local Settings\Application Data\SWB"
 
             Try
+                System.IO.Directory.Delete(CONFDIR, True)
                 System.Console.WriteLine("Setting Files Delete Successful.")
 
             Catch ex As Exception
