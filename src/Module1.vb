@@ -123,7 +123,7 @@ Public Module Module1
                 '[はい]をクリックした時の処理
                 System.Console.WriteLine("Yes")
                 System.Console.WriteLine("SimpleWebBrowser Launching...")
-                Call System.Diagnostics.Process.Start(Location + "\SimpleWebBrowser.exe")
+                Call System.Diagnostics.Process.Start(System.IO.Path.Combine(Location, "SimpleWebBrowser.exe"))
             Else
                 System.Console.WriteLine("No")
                 System.Console.WriteLine("SWB_Tools Suspending...")
@@ -136,7 +136,7 @@ Public Module Module1
                 '[はい]をクリックした時の処理
                 System.Console.WriteLine("Yes")
                 System.Console.WriteLine("SimpleWebBrowser Launching...")
-                Call System.Diagnostics.Process.Start(Location + "\SimpleWebBrowser.exe")
+                Call System.Diagnostics.Process.Start(System.IO.Path.Combine(Location, "SimpleWebBrowser.exe"))
             Else
                 System.Console.WriteLine("No")
                 System.Console.WriteLine("SWB_Tools Suspending...")
