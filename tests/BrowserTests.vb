@@ -248,13 +248,9 @@ Public Class BrowserTests
 
     <Fact>
     Public Sub J20_InternetOptionsAsksRundll32ForTheControlPanel()
-        Dim dir = Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString("N"))
-        Directory.CreateDirectory(dir)
-        Dim stub = Path.Combine(dir, "rundll32.exe")
-        File.WriteAllText(stub, "#!/bin/sh" & vbLf & "echo ""$*"" > """ & stub & ".args""" & vbLf)
-        Diagnostics.Process.Start("chmod", "+x " & stub).WaitForExit()
+        Dim stub = Script("rundll32.exe")
         Dim path0 = Environment.GetEnvironmentVariable("PATH")
-        Environment.SetEnvironmentVariable("PATH", dir & ":" & path0)
+        Environment.SetEnvironmentVariable("PATH", Path.GetDirectoryName(stub) & ":" & path0)
         Dim frm = Start()
         frm.インターネットオプションToolStripMenuItem1.PerformClick()
         Assert.True(Pump(5000, Function() File.Exists(stub & ".args")))

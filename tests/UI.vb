@@ -78,4 +78,24 @@ Friend Module UI
         Return Pump(10000, Function() status.Text.Contains(url))
     End Function
 
+    ''' <summary>The folder USERPROFILE\Local Settings\Application Data\SWB that Module1 works on.</summary>
+    Friend ReadOnly Property ConfDir As String
+        Get
+            Return Path.Combine(Environment.GetEnvironmentVariable("USERPROFILE"), "Local Settings", "Application Data", "SWB")
+        End Get
+    End Property
+
+    ''' <summary>
+    ''' Writes an executable shell script named name into a folder of its own; it writes its
+    ''' arguments to its own path & ".args". Returns the script's path.
+    ''' </summary>
+    Friend Function Script(ByVal name As String) As String
+        Dim dir = Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString("N"))
+        Directory.CreateDirectory(dir)
+        Dim file = Path.Combine(dir, name)
+        IO.File.WriteAllText(file, "#!/bin/sh" & vbLf & "echo ""$*"" > """ & file & ".args""" & vbLf)
+        Diagnostics.Process.Start("chmod", "+x " & file).WaitForExit()
+        Return file
+    End Function
+
 End Module
