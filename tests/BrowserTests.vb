@@ -145,8 +145,42 @@ Public Class BrowserTests
         Assert.NotEmpty(busy)
         Assert.DoesNotContain(True, busy)
         Assert.DoesNotContain(url2, frm.Label1.Text)
+        ' Leaving a new tab while its first page loads and coming back keeps the load in that tab.
+        frm.TabControl1.SelectedTab = frm.TabPage3
+        Dim url3 = Slow(65536)
+        frm.adr.Text = url3
+        frm.butNavigate.PerformClick()
+        Assert.True(Pump(5000, Function() frm.ProgressBar3.Visible))
+        frm.TabControl1.SelectedTab = frm.TabPage1
+        Pump(100)
+        frm.TabControl1.SelectedTab = frm.TabPage3
+        Pump(100)
+        Assert.NotEqual("タブを初期化しました", frm.Label3.Text)
+        Assert.False(Form1.bolInstInit3)
+        Assert.Same(Cursors.AppStarting, frm.Cursor)
+        Assert.True(Loaded(frm.Label3, url3))
         frm.Dispose()
     End Sub
+
+    ''' <summary>Serves one page of size bytes from a local port, 4 KB every 250 ms, with its Content-Length.</summary>
+    Private Shared Function Slow(ByVal size As Integer) As String
+        Dim srv As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
+        srv.Start()
+        Threading.ThreadPool.QueueUserWorkItem(
+            Sub()
+                Using c = srv.AcceptTcpClient(), s = c.GetStream()
+                    s.Read(New Byte(4095) {}, 0, 4096)
+                    Dim head = Text.Encoding.ASCII.GetBytes("HTTP/1.0 200 OK" & vbCrLf & "Content-Length: " & size & vbCrLf & vbCrLf)
+                    s.Write(head, 0, head.Length)
+                    For i = 1 To size \ 4096
+                        Threading.Thread.Sleep(250)
+                        s.Write(New Byte(4095) {}, 0, 4096)
+                    Next
+                End Using
+                srv.Stop()
+            End Sub)
+        Return "http://localhost:" & CType(srv.LocalEndpoint, Net.IPEndPoint).Port & "/"
+    End Function
 
     <Fact>
     Public Sub J11_PopupBlockCancelsNewWindowAndShowsNotice()

@@ -105,6 +105,7 @@ namespace Mono.WebKit
         {
             var page = new MemoryStream();
             string status;
+            bool committed = false;
             try
             {
                 if (!url.StartsWith("about:", StringComparison.OrdinalIgnoreCase))
@@ -112,6 +113,9 @@ namespace Mono.WebKit
                     using (var response = WebRequest.Create(url).GetResponse())
                     using (var stream = response.GetResponseStream())
                     {
+                        // The page is committed when its response arrives, so Url is set while the body loads.
+                        committed = true;
+                        Post(id, () => LoadCommited?.Invoke(this, new LoadCommitedEventArgs(url)));
                         long total = response.ContentLength;
                         var buffer = new byte[8192];
                         int n;
@@ -136,7 +140,7 @@ namespace Mono.WebKit
             {
                 ProgressChanged?.Invoke(this, new ProgressChangedEventArgs(size, size));
                 StatusChanged?.Invoke(this, new StatusChangedEventArgs(status, 0));
-                LoadCommited?.Invoke(this, new LoadCommitedEventArgs(url));
+                if (!committed) LoadCommited?.Invoke(this, new LoadCommitedEventArgs(url));
                 if (opensWindow && CreateNewWindow != null) CreateNewWindow(this, new CreateNewWindowEventArgs(false));
             });
         }
