@@ -75,16 +75,16 @@ Public Module Module1
     End Sub
 
     ''' <summary>
-    ''' bef and af arrive as strings from Run and are converted to Integer at the call. Nothing
-    ''' becomes 0, and non-numeric text throws before this method starts.
+    ''' bef and af are version folder names, such as 1.0.0.0, as Run hands them on.
     ''' </summary>
-    Public Sub mov(ByVal bef As Integer, ByVal af As Integer)
+    Public Sub mov(ByVal bef As String, ByVal af As String)
 
         System.Console.WriteLine("バージョン" & bef & "の設定ファイルを" & af & "に移行します。よろしいですか?")
         Dim CONFDIR As String = System.Environment.GetEnvironmentVariable("USERPROFILE") & "\Local Settings\Application Data\SWB"
-        ' GetValue(0) takes the first subdirectory of CONFDIR. This runs before the prompt and
-        ' outside any Try, so a missing or empty folder throws before the user is asked.
-        Dim CONFDIRT = System.IO.Directory.GetDirectories(CONFDIR).GetValue(0)
+        ' The subdirectory of CONFDIR that holds the source version's user.config. Without one, or
+        ' without CONFDIR, it stays Nothing and the copy below reports the missing file.
+        Dim CONFDIRT As String = Nothing
+        If System.IO.Directory.Exists(CONFDIR) Then CONFDIRT = Array.Find(System.IO.Directory.GetDirectories(CONFDIR), Function(d) System.IO.File.Exists(d & "\" & bef & "\user.config"))
 
 
         If MsgBox("バージョン" & bef & "の設定ファイルを" & af & "に移行します。よろしいですか?", vbYesNo, "SimpleWebBrowser") = vbYes Then
@@ -92,23 +92,25 @@ Public Module Module1
             System.Console.WriteLine("Yes")
 
             ' File.Copy without overwrite throws if the destination exists, so the old file is
-            ' deleted first. When the target version has no user.config, nothing is copied.
+            ' deleted first. A target version without user.config, or without its folder, gets
+            ' the copy too.
             If System.IO.File.Exists(CONFDIRT & "\" & af & "\user.config") = True Then
                 System.Console.WriteLine("移行先のファイルを削除しています")
                 System.IO.File.Delete(CONFDIRT & "\" & af & "\user.config")
-
-                System.Console.WriteLine("ファイルを移行しています")
-
-                Try
-                    'Move Config file.
-                    System.IO.File.Copy(CONFDIRT & "\" & bef & "\user.config", CONFDIRT & "\" & af & "\user.config")
-                    System.Console.WriteLine("File Copy Successful.")
-
-                Catch ex As Exception
-                    System.Console.WriteLine("Error Corrupted." & ex.Message)
-                    MsgBox("ファイルをコピーできません" & ex.Message)
-                End Try
             End If
+
+            System.Console.WriteLine("ファイルを移行しています")
+
+            Try
+                'Move Config file.
+                If CONFDIRT IsNot Nothing Then System.IO.Directory.CreateDirectory(CONFDIRT & "\" & af)
+                System.IO.File.Copy(CONFDIRT & "\" & bef & "\user.config", CONFDIRT & "\" & af & "\user.config")
+                System.Console.WriteLine("File Copy Successful.")
+
+            Catch ex As Exception
+                System.Console.WriteLine("Error Corrupted." & ex.Message)
+                MsgBox("ファイルをコピーできません" & ex.Message)
+            End Try
 
 
         End If

@@ -37,21 +37,22 @@ Public Class ModuleTests
     <Fact>
     Public Sub J23_MigrateFromTheMenuCopiesTheOldVersionsSettings()
         Dim frm = Start()
-        Dim dirT = Versions("1", "2")
-        Answer(DialogResult.OK, Sub(f) CType(f, Dialog4).TextBox1.Text = "1")
-        Answer(DialogResult.OK, Sub(f) CType(f, Dialog4).TextBox1.Text = "2")
+        Dim dirT = Versions("1.0.0.0", "2.0.0.0")
+        Directory.CreateDirectory(Path.Combine(ConfDir, "SimpleWebBrowser.exe_Url_other", "2.0.0.0"))
+        Answer(DialogResult.OK, Sub(f) CType(f, Dialog4).TextBox1.Text = "1.0.0.0")
+        Answer(DialogResult.OK, Sub(f) CType(f, Dialog4).TextBox1.Text = "2.0.0.0")
         Answer(DialogResult.OK)
         Answer(DialogResult.Yes)
         Answer(DialogResult.Yes)
         Answer(DialogResult.No)
         frm.以前のバージョンの設定を移行するToolStripMenuItem.PerformClick()
-        Assert.Equal("1", File.ReadAllText(Path.Combine(dirT, "2", "user.config")))
-        Assert.Equal("バージョン1の設定ファイルを2に移行します。よろしいですか?", Shown(2))
+        Assert.Equal("1.0.0.0", File.ReadAllText(Path.Combine(dirT, "2.0.0.0", "user.config")))
+        Assert.Equal("バージョン1.0.0.0の設定ファイルを2.0.0.0に移行します。よろしいですか?", Shown(2))
         Assert.True(Pump(5000, Function() frm.IsDisposed))
     End Sub
 
     <Fact>
-    Public Sub J23_NothingChangesOnCancelOrWithoutTargetSettings()
+    Public Sub J23_NothingChangesOnCancel_ANewVersionGetsTheSettings()
         Dim frm = Start()
         Dim dirT = Versions("1", "2")
         Answer(DialogResult.Cancel)
@@ -67,7 +68,14 @@ Public Class ModuleTests
         Answer(DialogResult.No)
         Module1.Run("loc", "Move", "2", "3")
         Assert.Equal(2, Shown.Count)
-        Assert.False(Directory.Exists(Path.Combine(dirT, "3")))
+        Assert.Equal("2", File.ReadAllText(Path.Combine(dirT, "3", "user.config")))
+        ' With no folder holding the source version, the copy fails and says so.
+        Directory.Delete(dirT, True)
+        Answer(DialogResult.Yes)
+        Answer(DialogResult.OK)
+        Answer(DialogResult.No)
+        Module1.Run("loc", "Move", "2", "3")
+        Assert.StartsWith("ファイルをコピーできません", Shown(3))
     End Sub
 
     <Fact>
