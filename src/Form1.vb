@@ -136,7 +136,8 @@ Public Class Form1
 
     ''' <summary>
     ''' On a Yes answer the close is cancelled here, and shutdown continues through exiting after
-    ''' the timer. The sender doubles as a delete flag. The settings-delete menu passes the Boolean
+    ''' the timer. On No the window's own close is cancelled too; ex, which the menus pass, is left
+    ''' as it is. The sender doubles as a delete flag. The settings-delete menu passes the Boolean
     ''' True, whose text is "True". A close raised by the form passes the form instead.
     ''' </summary>
     Private Sub Form1_FormClosing(ByVal IsSettingDeleteMode As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles MyBase.FormClosing
@@ -147,6 +148,8 @@ Public Class Form1
             bolExit = True
             Call exiting()
             ' Keeps the form alive until exiting has waited and disposed the browsers.
+            e.Cancel = True
+        ElseIf e IsNot ex Then
             e.Cancel = True
         End If
     End Sub
@@ -827,7 +830,7 @@ Public Class Form1
             SaveSettings()
             MsgBox("設定を保存しました")
         Catch ex As Exception
-            MsgBox("エラーが発生しました。" & ex.Data.ToString)
+            MsgBox("エラーが発生しました。" & ex.Message)
         End Try
     End Sub
 
@@ -1183,9 +1186,10 @@ Public Class Form1
             Me.WindowState = frmPrev
         End If
         objSetting.setWinState = Me.WindowState
+        ' A failed save is passed on to the save-now menu; on exit it is dropped.
         Try
             objSetting.save()
-        Catch
+        Catch When IsFormClosing
         End Try
         ' Refreshes the settings path shown in the version dialog, since saving may have created
         ' the file.
@@ -1299,8 +1303,8 @@ Public Class Form1
 
     Private Sub 以前のバージョンの設定を移行するToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 以前のバージョンの設定を移行するToolStripMenuItem.Click
         ' Asks for the source version and then the target version, each in its own dialog;
-        ' cancelling either one aborts. The form is then closed through Form1_FormClosing before
-        ' Run is called. The menu item is hidden in the designer.
+        ' cancelling either one aborts. The form is then closed through Form1_FormClosing, and Run
+        ' is called only when the exit was confirmed. The menu item is hidden in the designer.
         Dim frmOldVer As New Dialog4
         frmOldVer.Text = strName
         frmOldVer.Label1.Text = "移行元のバージョンを入力してください"
@@ -1323,7 +1327,7 @@ Public Class Form1
         End If
         MsgBox(strOld & "から" & strNew & "へ設定ファイルを移行するためにSimpleWebBrowserを終了します")
         Form1_FormClosing(sender, ex)
-        Run(strLoc, "Move", strOld, strNew)
+        If bolExit Then Run(strLoc, "Move", strOld, strNew)
         frmOldVer.Dispose()
     End Sub
 #End Region

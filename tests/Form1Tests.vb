@@ -119,11 +119,14 @@ Public Class Form1Tests
     End Sub
 
     <Fact>
-    Public Sub J21_ExitNoFromMenuKeepsWindow()
+    Public Sub J21_ExitNoFromMenuOrCloseBoxKeepsWindow()
         Dim frm = Start()
         Answer(DialogResult.No)
         frm.ToolStripMenuItem1.PerformClick()
+        Answer(DialogResult.No)
+        frm.Close()
         Pump(3500)
+        Assert.Equal(2, Shown.Count)
         Assert.False(frm.IsDisposed)
         Assert.True(frm.Visible)
         frm.Dispose()
