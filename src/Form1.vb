@@ -445,9 +445,9 @@ Public Class Form1
     End Sub
 
     ''' <summary>
-    ''' Maximum is set before Value so that Value stays within range. A progress of -1, 0 or the
-    ''' maximum counts as finished. The cursor changes only when this tab is selected; cu1 keeps the
-    ''' state for later.
+    ''' Maximum is set before Value, and Value is held to it, since the current progress can be
+    ''' reported above the maximum. A progress of -1, 0 or the maximum counts as finished. The
+    ''' cursor changes only when this tab is selected; cu1 keeps the state for later.
     ''' </summary>
     Private Sub wb1_ProgressChanged(ByVal sender As Object, ByVal e As System.Windows.Forms.WebBrowserProgressChangedEventArgs) Handles wb1.ProgressChanged
         ProgressBar1.Maximum = e.MaximumProgress
@@ -459,7 +459,7 @@ Public Class Form1
             End If
             cu1 = False
         Else
-            ProgressBar1.Value = e.CurrentProgress
+            ProgressBar1.Value = Math.Min(e.CurrentProgress, e.MaximumProgress)
             ProgressBar1.Visible = True
             If intSelectTab = 1 Then
                 Me.Cursor = Cursors.AppStarting
@@ -477,7 +477,7 @@ Public Class Form1
             End If
             cu2 = False
         Else
-            ProgressBar2.Value = e.CurrentProgress
+            ProgressBar2.Value = Math.Min(e.CurrentProgress, e.MaximumProgress)
             ProgressBar2.Visible = True
             If intSelectTab = 2 Then
                 Me.Cursor = Cursors.AppStarting
@@ -495,7 +495,7 @@ Public Class Form1
             End If
             cu3 = False
         Else
-            ProgressBar3.Value = e.CurrentProgress
+            ProgressBar3.Value = Math.Min(e.CurrentProgress, e.MaximumProgress)
             ProgressBar3.Visible = True
             If intSelectTab = 3 Then
                 Me.Cursor = Cursors.AppStarting
@@ -513,7 +513,7 @@ Public Class Form1
             End If
             cu4 = False
         Else
-            ProgressBar4.Value = e.CurrentProgress
+            ProgressBar4.Value = Math.Min(e.CurrentProgress, e.MaximumProgress)
             ProgressBar4.Visible = True
             If intSelectTab = 4 Then
                 Me.Cursor = Cursors.AppStarting
@@ -531,7 +531,7 @@ Public Class Form1
             End If
             cu5 = False
         Else
-            ProgressBar5.Value = e.CurrentProgress
+            ProgressBar5.Value = Math.Min(e.CurrentProgress, e.MaximumProgress)
             ProgressBar5.Visible = True
             If intSelectTab = 5 Then
                 Me.Cursor = Cursors.AppStarting
@@ -542,33 +542,33 @@ Public Class Form1
 
     Private Sub wb1_NewWindow(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles wb1.NewWindow
         If ポップアップブロックを利用するToolStripMenuItem.Checked Then
-            ' Saves the current address before PopBlk overwrites the bar, so Timer1_Tick can put
-            ' it back.
-            wb1url = adr.Text
+            ' Saves the address of the selected tab before PopBlk overwrites the bar, so
+            ' Timer1_Tick can put it back. A bar that shows the notice has none to save.
+            If intSelectTab = 1 And adr.Text <> strPopBlkTxt Then wb1url = adr.Text
             PopBlk(e)
         End If
     End Sub
     Private Sub wb2_NewWindow(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles wb2.NewWindow
         If ポップアップブロックを利用するToolStripMenuItem.Checked Then
-            wb2url = adr.Text
+            If intSelectTab = 2 And adr.Text <> strPopBlkTxt Then wb2url = adr.Text
             PopBlk(e)
         End If
     End Sub
     Private Sub wb3_NewWindow(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles wb3.NewWindow
         If ポップアップブロックを利用するToolStripMenuItem.Checked Then
-            wb3url = adr.Text
+            If intSelectTab = 3 And adr.Text <> strPopBlkTxt Then wb3url = adr.Text
             PopBlk(e)
         End If
     End Sub
     Private Sub wb4_NewWindow(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles wb4.NewWindow
         If ポップアップブロックを利用するToolStripMenuItem.Checked Then
-            wb4url = adr.Text
+            If intSelectTab = 4 And adr.Text <> strPopBlkTxt Then wb4url = adr.Text
             PopBlk(e)
         End If
     End Sub
     Private Sub wb5_NewWindow(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles wb5.NewWindow
         If ポップアップブロックを利用するToolStripMenuItem.Checked Then
-            wb5url = adr.Text
+            If intSelectTab = 5 And adr.Text <> strPopBlkTxt Then wb5url = adr.Text
             PopBlk(e)
         End If
     End Sub
@@ -576,8 +576,10 @@ Public Class Form1
     ''' Shows a notice in the address bar for 3000 ms and cancels the new window. Timer1 is declared
     ''' WithEvents, so assigning a new Timer moves the Tick handler onto it. strTimMode must be "PB"
     ''' before the first tick. Callers store the current address first so the tick can restore it.
+    ''' A reset, exit or notice still waiting on Timer1 is finished first, so it is not lost.
     ''' </summary>
     Private Sub PopBlk(e As System.ComponentModel.CancelEventArgs)
+        If Timer1.Enabled Then Timer1_Tick(Timer1, EventArgs.Empty)
         adr.Text = strPopBlkTxt
         adr.BackColor = Color.Cyan
         adr.ForeColor = Color.DarkRed
@@ -871,7 +873,7 @@ Public Class Form1
         If text = strHTTP Or text = ab Or text = Nothing Then
             Navi(query)
         Else
-            Navi(query & text)
+            Navi(query & Uri.EscapeDataString(text))
         End If
     End Sub
 
@@ -923,6 +925,10 @@ Public Class Form1
         adr.BackColor = colBack
         If WaitDisToolStripMenuItem.Checked Then
             If bolWaited = False Then
+                ' A reset, exit or notice still waiting on Timer1 is finished first. When that was
+                ' this tab's own reset, or the exit, WB is gone and there is nothing left to do.
+                If Timer1.Enabled Then Timer1_Tick(Timer1, EventArgs.Empty)
+                If WB.IsDisposed Then Exit Sub
                 strTimMode = strTimDis
                 Timer1.Dispose()
                 Timer1 = New System.Windows.Forms.Timer()
@@ -944,25 +950,26 @@ Public Class Form1
     End Sub
 
     ''' <summary>
-    ''' Disposes the given browser and puts a new one in its place. The tab page is chosen by
-    ''' intSelectTab, not by WB, so WB must be the browser of the selected tab. Assigning the new
-    ''' control to wb1..wb5 moves the WithEvents handlers onto it. The tab is then marked fresh,
-    ''' with no URL or title.
+    ''' Disposes the given browser and puts a new one in its place, in the tab page that holds WB,
+    ''' which after the reset wait need not be the selected one. Assigning the new control to
+    ''' wb1..wb5 moves the WithEvents handlers onto it. The tab is then marked fresh, with no URL or
+    ''' title.
     ''' </summary>
     Public Sub test2(ByVal WB As WebBrowser)
-        If intSelectTab = 1 Then
+        Dim intTab As Integer = TabControl1.TabPages.IndexOf(WB.Parent) + 1
+        If intTab = 1 Then
             TabPage1.Controls.Remove(WB)
         End If
-        If intSelectTab = 2 Then
+        If intTab = 2 Then
             TabPage2.Controls.Remove(WB)
         End If
-        If intSelectTab = 3 Then
+        If intTab = 3 Then
             TabPage3.Controls.Remove(WB)
         End If
-        If intSelectTab = 4 Then
+        If intTab = 4 Then
             TabPage4.Controls.Remove(WB)
         End If
-        If intSelectTab = 5 Then
+        If intTab = 5 Then
             TabPage5.Controls.Remove(WB)
         End If
         WB.Dispose()	'WBコントロールを開放
@@ -970,7 +977,7 @@ Public Class Form1
         ' new control reachable.
         WB = New WebBrowser	'新しいWBコントロールを再定義
 
-        If intSelectTab = 1 Then
+        If intTab = 1 Then
             wb1 = WB
             TabPage1.Controls.Add(wb1)
             bolInstInit1 = True
@@ -980,7 +987,7 @@ Public Class Form1
             TabPage1.Text = TabPage1.Name
             ProgressBar1.Visible = False
             cu1 = False
-        ElseIf intSelectTab = 2 Then
+        ElseIf intTab = 2 Then
             wb2 = WB
             TabPage2.Controls.Add(wb2)
             bolInstInit2 = True
@@ -990,7 +997,7 @@ Public Class Form1
             TabPage2.Text = TabPage2.Name
             ProgressBar2.Visible = False
             cu2 = False
-        ElseIf intSelectTab = 3 Then
+        ElseIf intTab = 3 Then
             wb3 = WB
             TabPage3.Controls.Add(wb3)
             bolInstInit3 = True
@@ -1000,7 +1007,7 @@ Public Class Form1
             TabPage3.Text = TabPage3.Name
             ProgressBar3.Visible = False
             cu3 = False
-        ElseIf intSelectTab = 4 Then
+        ElseIf intTab = 4 Then
             wb4 = WB
             TabPage4.Controls.Add(wb4)
             bolInstInit4 = True
@@ -1010,7 +1017,7 @@ Public Class Form1
             TabPage4.Text = TabPage4.Name
             ProgressBar4.Visible = False
             cu4 = False
-        ElseIf intSelectTab = 5 Then
+        ElseIf intTab = 5 Then
             wb5 = WB
             TabPage5.Controls.Add(wb5)
             bolInstInit5 = True
@@ -1026,6 +1033,8 @@ Public Class Form1
         ' of 592 x 292 this gives 585 x 243, the size of wb1 in the designer.
         WB.Size = New Size(TabControl1.Size.Width - 7, TabControl1.Height - 49)
         WB.Anchor = AnchorStyles.Top Or AnchorStyles.Bottom Or AnchorStyles.Left Or AnchorStyles.Right
+        ' The address bar, title and cursor are shared and belong to the selected tab.
+        If intTab <> intSelectTab Then Exit Sub
         adr.Text = strHTTP
         Me.Text = strName
         Me.Cursor = Cursors.Default

@@ -82,6 +82,27 @@ Public Class BrowserTests
         Assert.True(Pump(5000, Function() Not Application.OpenForms.OfType(Of SplashScreen2).Any()))
         Assert.NotSame(old, frm.wb1)
         Assert.True(Form1.bolInstInit1)
+        ' A tab switch and a popup during the wait rebuild the tab that waited, at once.
+        frm.ポップアップブロックを利用するToolStripMenuItem.PerformClick()
+        Go(frm, Page("a"))
+        old = frm.wb1
+        frm.butAb.PerformClick()
+        frm.TabControl1.SelectedTab = frm.TabPage2
+        Dim old2 = frm.wb2
+        frm.adr.Text = Page("<script>window.open('x.html')</script>")
+        frm.butNavigate.PerformClick()
+        Assert.True(Pump(2500, Function() frm.adr.ReadOnly))
+        Assert.False(Application.OpenForms.OfType(Of SplashScreen2).Any())
+        Assert.True(old.IsDisposed)
+        Assert.Same(frm.TabPage1, frm.wb1.Parent)
+        Assert.Same(old2, frm.wb2)
+        ' Another reset during the wait leaves no wait screen behind.
+        Pump(3500)
+        frm.butAb.PerformClick()
+        frm.butAb.PerformClick()
+        Assert.True(Pump(5000, Function() Not Application.OpenForms.OfType(Of SplashScreen2).Any()))
+        Assert.True(Form1.bolInstInit2)
+        Assert.Same(frm.TabPage2, frm.wb2.Parent)
         frm.Dispose()
     End Sub
 
@@ -159,6 +180,10 @@ Public Class BrowserTests
         Assert.False(Form1.bolInstInit3)
         Assert.Same(Cursors.AppStarting, frm.Cursor)
         Assert.True(Loaded(frm.Label3, url3))
+        ' A progress above the maximum, as browsers can report it, fills the bar.
+        GetType(Form1).GetMethod("wb1_ProgressChanged", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).
+            Invoke(frm, {frm.wb1, New WebBrowserProgressChangedEventArgs(150, 100)})
+        Assert.Equal(100, frm.ProgressBar1.Value)
         frm.Dispose()
     End Sub
 
@@ -201,6 +226,13 @@ Public Class BrowserTests
         Assert.True(frm.adr.ReadOnly)
         Assert.True(Pump(5000, Function() frm.adr.Text = url))
         Assert.False(frm.adr.ReadOnly)
+        ' Popups in a row keep the tab's address.
+        frm.butRefresh.PerformClick()
+        Assert.True(Pump(2000, Function() cancels.Count = 3))
+        frm.butRefresh.PerformClick()
+        Assert.True(Pump(2000, Function() cancels.Count = 4))
+        Assert.True(Pump(8000, Function() frm.adr.Text = url))
+        Assert.Equal(url, Form1.wb1url)
         Answer(DialogResult.No)
         frm.ポップアップブロックを利用するToolStripMenuItem.PerformClick()
         Assert.Single(Shown)
