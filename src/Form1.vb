@@ -20,8 +20,8 @@ Public Class Form1
     Friend Shared wb4title As String
     Friend Shared wb5title As String
     ''' <summary>
-    ''' Tab 1 starts False, unlike tabs 2 to 5. Form1_Load rebuilds tab 1 through test2, which sets
-    ''' it to True.
+    ''' Tab 1 starts False, unlike tabs 2 to 5. Form1_Load rebuilds tab 1 through wbRebuild, which
+    ''' sets it to True.
     ''' </summary>
     Friend Shared bolInstInit1 As Boolean
     ''' <summary>
@@ -102,7 +102,7 @@ Public Class Form1
         Me.WindowState = objSetting.setWinState
         wb1.Navigate(ab)
         ' intSelectTab starts at 1, so this replaces tab 1's control and marks it fresh.
-        test2(wb1)
+        wbRebuild(wb1)
         Label1.Text = "Application Initialized."
         frmVer.Label1.Text = "Version : " & strVer
         frmVer.Label2.Text = "File Location : " & strLoc
@@ -184,7 +184,7 @@ Public Class Form1
                 ' control is rebuilt.
                 strTest = wb1.Url.ToString
             Catch
-                If Not bolInstInit1 Then test2(wb1)
+                If Not bolInstInit1 Then wbRebuild(wb1)
             End Try
             ' The window shows the page title only for a used tab with a real address.
             If (wb1url = strHTTP) Or (wb1url = ab) Or (bolInstInit1) Or (wb1title = Nothing) Then
@@ -210,7 +210,7 @@ Public Class Form1
             Try
                 strTest = wb2.Url.ToString
             Catch
-                If Not bolInstInit2 Then test2(wb2)
+                If Not bolInstInit2 Then wbRebuild(wb2)
             End Try
             If (wb2url = strHTTP) Or (wb2url = ab) Or (bolInstInit2) Or (wb2title = Nothing) Then
                 Me.Text = strName
@@ -233,7 +233,7 @@ Public Class Form1
             Try
                 strTest = wb3.Url.ToString
             Catch
-                If Not bolInstInit3 Then test2(wb3)
+                If Not bolInstInit3 Then wbRebuild(wb3)
             End Try
             If (wb3url = strHTTP) Or (wb3url = ab) Or (bolInstInit3) Or (wb3title = Nothing) Then
                 Me.Text = strName
@@ -256,7 +256,7 @@ Public Class Form1
             Try
                 strTest = wb4.Url.ToString
             Catch
-                If Not bolInstInit4 Then test2(wb4)
+                If Not bolInstInit4 Then wbRebuild(wb4)
             End Try
             If (wb4url = strHTTP) Or (wb4url = ab) Or (bolInstInit4) Or (wb4title = Nothing) Then
                 Me.Text = strName
@@ -279,7 +279,7 @@ Public Class Form1
             Try
                 strTest = wb5.Url.ToString
             Catch
-                If Not bolInstInit5 Then test2(wb5)
+                If Not bolInstInit5 Then wbRebuild(wb5)
             End Try
             If (wb5url = strHTTP) Or (wb5url = ab) Or (bolInstInit5) Or (wb5title = Nothing) Then
                 Me.Text = strName
@@ -920,7 +920,7 @@ Public Class Form1
     ''' Timer1_Tick then calls back with bolWaited True to do the rebuild. DWB holds the browser
     ''' between the two calls.
     ''' </summary>
-    Public Sub test(ByVal WB As WebBrowser, Optional ByVal bolWaited As Boolean = False)
+    Public Sub wbInstInit(ByVal WB As WebBrowser, Optional ByVal bolWaited As Boolean = False)
         adr.ForeColor = colFore
         adr.BackColor = colBack
         If WaitDisToolStripMenuItem.Checked Then
@@ -941,11 +941,11 @@ Public Class Form1
                 frmWait.Show()
                 Timer1.Enabled = True
             Else
-                test2(WB)
+                wbRebuild(WB)
                 frmWait.Dispose()
             End If
         Else
-            test2(WB)
+            wbRebuild(WB)
         End If
     End Sub
 
@@ -955,7 +955,7 @@ Public Class Form1
     ''' wb1..wb5 moves the WithEvents handlers onto it. The tab is then marked fresh, with no URL or
     ''' title.
     ''' </summary>
-    Public Sub test2(ByVal WB As WebBrowser)
+    Public Sub wbRebuild(ByVal WB As WebBrowser)
         Dim intTab As Integer = TabControl1.TabPages.IndexOf(WB.Parent) + 1
         If intTab = 1 Then
             TabPage1.Controls.Remove(WB)
@@ -1119,7 +1119,7 @@ Public Class Form1
             (intSelectTab = 5 And bolInstInit5 = True) Then
                 MsgBox(strAlready)
             Else
-                test(WB)
+                wbInstInit(WB)
             End If
         Else
             If intSelectTab = 1 Then
@@ -1255,11 +1255,11 @@ Public Class Form1
                 exiting(True)
             Else
                 If WaitDisToolStripMenuItem.Checked Then
-                    ' Second phase of a reset: test with bolWaited True rebuilds the control held
-                    ' in DWB and closes the wait screen.
-                    test(DWB, True)
+                    ' Second phase of a reset: wbInstInit with bolWaited True rebuilds the control
+                    ' held in DWB and closes the wait screen.
+                    wbInstInit(DWB, True)
                 Else
-                    test2(DWB)
+                    wbRebuild(DWB)
                 End If
             End If
         ElseIf strTimMode = strTimPopBlk Then
