@@ -59,11 +59,11 @@ Partial Class Form1
         Me.butNavigate = New System.Windows.Forms.Button
         Me.adr = New System.Windows.Forms.TextBox
         Me.MenuStrip1 = New System.Windows.Forms.MenuStrip
-        Me.印刷ToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
+        Me.ブラウザToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
         Me.インスタンス初期化ToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
         Me.ToolStripSeparator1 = New System.Windows.Forms.ToolStripSeparator
         Me.印刷プレビューToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
-        Me.印刷ToolStripMenuItem1 = New System.Windows.Forms.ToolStripMenuItem
+        Me.印刷ToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
         Me.ToolStripSeparator5 = New System.Windows.Forms.ToolStripSeparator
         Me.設定ファイルを削除するToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
         Me.設定を今すぐ保存するToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
@@ -74,7 +74,7 @@ Partial Class Form1
         Me.以前のバージョンの設定を移行するToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
         Me.前に戻るToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
         Me.次に進むToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
-        Me.TestToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
+        Me.ブックマークToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
         Me.ブックマークに追加ToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
         Me.ToolStripSeparator2 = New System.Windows.Forms.ToolStripSeparator
         Me.ToolStripComboBox1 = New System.Windows.Forms.ToolStripComboBox
@@ -497,19 +497,19 @@ Partial Class Form1
         '
         'MenuStrip1
         '
-        Me.MenuStrip1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.印刷ToolStripMenuItem, Me.前に戻るToolStripMenuItem, Me.次に進むToolStripMenuItem, Me.TestToolStripMenuItem, Me.ConfigToolStripMenuItem, Me.バージョン情報ToolStripMenuItem, Me.ページ情報ToolStripMenuItem, Me.ToolStripMenuItem1})
+        Me.MenuStrip1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.ブラウザToolStripMenuItem, Me.前に戻るToolStripMenuItem, Me.次に進むToolStripMenuItem, Me.ブックマークToolStripMenuItem, Me.ConfigToolStripMenuItem, Me.バージョン情報ToolStripMenuItem, Me.ページ情報ToolStripMenuItem, Me.ToolStripMenuItem1})
         Me.MenuStrip1.Location = New System.Drawing.Point(0, 0)
         Me.MenuStrip1.Name = "MenuStrip1"
         Me.MenuStrip1.Size = New System.Drawing.Size(592, 24)
         Me.MenuStrip1.TabIndex = 6
         Me.MenuStrip1.Text = "MenuStrip1"
         '
-        '印刷ToolStripMenuItem
+        'ブラウザToolStripMenuItem
         '
-        Me.印刷ToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.インスタンス初期化ToolStripMenuItem, Me.ToolStripSeparator1, Me.印刷プレビューToolStripMenuItem, Me.印刷ToolStripMenuItem1, Me.ToolStripSeparator5, Me.設定ファイルを削除するToolStripMenuItem, Me.設定を今すぐ保存するToolStripMenuItem, Me.ToolStripSeparator4, Me.WindowsUpdateToolStripMenuItem, Me.ToolStripSeparator6, Me.終了ToolStripMenuItem, Me.以前のバージョンの設定を移行するToolStripMenuItem})
-        Me.印刷ToolStripMenuItem.Name = "印刷ToolStripMenuItem"
-        Me.印刷ToolStripMenuItem.Size = New System.Drawing.Size(53, 20)
-        Me.印刷ToolStripMenuItem.Text = "ブラウザ"
+        Me.ブラウザToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.インスタンス初期化ToolStripMenuItem, Me.ToolStripSeparator1, Me.印刷プレビューToolStripMenuItem, Me.印刷ToolStripMenuItem, Me.ToolStripSeparator5, Me.設定ファイルを削除するToolStripMenuItem, Me.設定を今すぐ保存するToolStripMenuItem, Me.ToolStripSeparator4, Me.WindowsUpdateToolStripMenuItem, Me.ToolStripSeparator6, Me.終了ToolStripMenuItem, Me.以前のバージョンの設定を移行するToolStripMenuItem})
+        Me.ブラウザToolStripMenuItem.Name = "ブラウザToolStripMenuItem"
+        Me.ブラウザToolStripMenuItem.Size = New System.Drawing.Size(53, 20)
+        Me.ブラウザToolStripMenuItem.Text = "ブラウザ"
         '
         'インスタンス初期化ToolStripMenuItem
         '
@@ -528,11 +528,11 @@ Partial Class Form1
         Me.印刷プレビューToolStripMenuItem.Size = New System.Drawing.Size(235, 22)
         Me.印刷プレビューToolStripMenuItem.Text = "印刷プレビュー"
         '
-        '印刷ToolStripMenuItem1
+        '印刷ToolStripMenuItem
         '
-        Me.印刷ToolStripMenuItem1.Name = "印刷ToolStripMenuItem1"
-        Me.印刷ToolStripMenuItem1.Size = New System.Drawing.Size(235, 22)
-        Me.印刷ToolStripMenuItem1.Text = "印刷"
+        Me.印刷ToolStripMenuItem.Name = "印刷ToolStripMenuItem"
+        Me.印刷ToolStripMenuItem.Size = New System.Drawing.Size(235, 22)
+        Me.印刷ToolStripMenuItem.Text = "印刷"
         '
         'ToolStripSeparator5
         '
@@ -592,12 +592,12 @@ Partial Class Form1
         Me.次に進むToolStripMenuItem.Size = New System.Drawing.Size(60, 20)
         Me.次に進むToolStripMenuItem.Text = "次に進む"
         '
-        'TestToolStripMenuItem
+        'ブックマークToolStripMenuItem
         '
-        Me.TestToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.ブックマークに追加ToolStripMenuItem, Me.ToolStripSeparator2, Me.ToolStripComboBox1, Me.を開くToolStripMenuItem, Me.を削除ToolStripMenuItem})
-        Me.TestToolStripMenuItem.Name = "TestToolStripMenuItem"
-        Me.TestToolStripMenuItem.Size = New System.Drawing.Size(68, 20)
-        Me.TestToolStripMenuItem.Text = "ブックマーク"
+        Me.ブックマークToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.ブックマークに追加ToolStripMenuItem, Me.ToolStripSeparator2, Me.ToolStripComboBox1, Me.を開くToolStripMenuItem, Me.を削除ToolStripMenuItem})
+        Me.ブックマークToolStripMenuItem.Name = "ブックマークToolStripMenuItem"
+        Me.ブックマークToolStripMenuItem.Size = New System.Drawing.Size(68, 20)
+        Me.ブックマークToolStripMenuItem.Text = "ブックマーク"
         '
         'ブックマークに追加ToolStripMenuItem
         '
@@ -785,12 +785,12 @@ Partial Class Form1
     Friend WithEvents ProgressBar5 As System.Windows.Forms.ProgressBar
     Friend WithEvents Label5 As System.Windows.Forms.Label
     Friend WithEvents wb5 As System.Windows.Forms.WebBrowser
+    Friend WithEvents ブラウザToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents 印刷ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents 印刷ToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents 印刷プレビューToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents インスタンス初期化ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents ToolStripSeparator1 As System.Windows.Forms.ToolStripSeparator
-    Friend WithEvents TestToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ブックマークToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents ToolStripComboBox1 As System.Windows.Forms.ToolStripComboBox
     Friend WithEvents を開くToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents ブックマークに追加ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem

@@ -614,7 +614,7 @@ Public Class Form1
 #End Region
 
 #Region "Toplevel Menu"
-    Private Sub 印刷ToolStripMenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 印刷ToolStripMenuItem1.Click
+    Private Sub 印刷ToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 印刷ToolStripMenuItem.Click
         If intSelectTab = 1 Then
             wb1.ShowPrintDialog()
         ElseIf intSelectTab = 2 Then
@@ -1220,19 +1220,19 @@ Public Class Form1
             frmVer.Label3.Text = "Settings File : " & vbCrLf & strSetLoc
             Exit Sub
         End Try
-        Dim strCnt As Integer = 0
-        While strCnt <= 50
+        Dim intCnt As Integer = 0
+        While intCnt <= 50
             Try
-                If System.IO.Directory.Exists(DirList.GetValue(strCnt) & "\" & strVer) Then
-                    strSetLoc = DirList.GetValue(strCnt) & "\" & strVer & "\user.config"
+                If System.IO.Directory.Exists(DirList.GetValue(intCnt) & "\" & strVer) Then
+                    strSetLoc = DirList.GetValue(intCnt) & "\" & strVer & "\user.config"
                     Exit While
                 End If
             Catch ex As IndexOutOfRangeException
             End Try
-            If strCnt = 50 Then
+            If intCnt = 50 Then
                 strSetLoc = strSetFileNotFound
             End If
-            strCnt = strCnt + 1
+            intCnt = intCnt + 1
         End While
         frmVer.Label3.Text = "Settings File : " & vbCrLf & strSetLoc
     End Sub
