@@ -112,8 +112,7 @@ Public Class Form1
         ' The settings lists are 0-based while the loop runs from 1 to Count. intBMCnt must equal
         ' the number of bookmarks for the add and delete code to work.
         For item = 1 To objSetting.setBMName.Count
-            Dim strget As String = objSetting.setBMName.Item(item - 1)
-            ToolStripComboBox1.Items.Add(strget)
+            ToolStripComboBox1.Items.Add(objSetting.setBMName.Item(item - 1))
             intBMCnt = intBMCnt + 1
         Next
         If objSetting.setAbDispose = True Then
@@ -822,9 +821,8 @@ Public Class Form1
 
     Private Sub 設定ファイルを削除するToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 設定ファイルを削除するToolStripMenuItem.Click
         MsgBox("設定ファイルの削除をする前にSimpleWebBrowserを終了してください")
-        Dim bolDlt = CBool("True")
         ' The Boolean True in the sender slot selects the delete mode in Form1_FormClosing.
-        Form1_FormClosing(bolDlt, ex)
+        Form1_FormClosing(True, ex)
     End Sub
 
     Private Sub 設定を今すぐ保存するToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 設定を今すぐ保存するToolStripMenuItem.Click
@@ -1166,24 +1164,24 @@ Public Class Form1
         Dim frmPrev As FormWindowState
         If IsFormClosing = True Then Me.Visible = False
         If AbDisposeToolStripMenuItem.Checked Then
-            objSetting.setAbDispose = CBool("True")
+            objSetting.setAbDispose = True
         Else
-            objSetting.setAbDispose = CBool("False")
+            objSetting.setAbDispose = False
         End If
         If PrtChkToolStripMenuItem.Checked Then
-            objSetting.setPrtChk = CBool("True")
+            objSetting.setPrtChk = True
         Else
-            objSetting.setPrtChk = CBool("False")
+            objSetting.setPrtChk = False
         End If
         If ポップアップブロックを利用するToolStripMenuItem.Checked Then
-            objSetting.setPopBlock = CBool("True")
+            objSetting.setPopBlock = True
         Else
-            objSetting.setPopBlock = CBool("False")
+            objSetting.setPopBlock = False
         End If
         If WaitDisToolStripMenuItem.Checked Then
-            objSetting.setWaitDis = CBool("True")
+            objSetting.setWaitDis = True
         Else
-            objSetting.setWaitDis = CBool("False")
+            objSetting.setWaitDis = False
         End If
         If IsFormClosing Then
             frmPrev = Me.WindowState
