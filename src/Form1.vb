@@ -932,7 +932,7 @@ Public Class Form1
                 Timer1 = New System.Windows.Forms.Timer()
                 Timer1.Interval = 3000
                 ' The old control is blanked here and disposed only in the second phase.
-                WB.Navigate("about:blank")
+                WB.Navigate(ab)
                 frmWait = New SplashScreen2
                 frmWait.TopMost = True
                 DWB = WB
@@ -1049,11 +1049,11 @@ Public Class Form1
             MsgBox("終了処理が不正に呼び出されました。処理を中断します。", , strName)
             Exit Sub
         ElseIf IsWaited = False Then
-            If bolInstInit1 = False Then wb1.Navigate("about:blank")
-            If bolInstInit2 = False Then wb2.Navigate("about:blank")
-            If bolInstInit3 = False Then wb3.Navigate("about:blank")
-            If bolInstInit4 = False Then wb4.Navigate("about:blank")
-            If bolInstInit5 = False Then wb5.Navigate("about:blank")
+            If bolInstInit1 = False Then wb1.Navigate(ab)
+            If bolInstInit2 = False Then wb2.Navigate(ab)
+            If bolInstInit3 = False Then wb3.Navigate(ab)
+            If bolInstInit4 = False Then wb4.Navigate(ab)
+            If bolInstInit5 = False Then wb5.Navigate(ab)
             Timer1.Dispose()
             ' Timer1 is replaced rather than reused; being WithEvents, the new instance keeps the
             ' Tick handler.
