@@ -69,7 +69,7 @@ Public Class Form1
     Private colFore As System.Drawing.Color
     Private frmWait As New SplashScreen2
     Private frmVer As New Dialog1
-    Private ex = New FormClosingEventArgs(CloseReason.UserClosing, False)
+    Private eMenuExit = New FormClosingEventArgs(CloseReason.UserClosing, False)
     Private strTimMode As String
     Private Const strTimNo As String = "no jobs"
     Private Const strTimPopBlk As String = "PB"
@@ -135,9 +135,9 @@ Public Class Form1
 
     ''' <summary>
     ''' On a Yes answer the close is cancelled here, and shutdown continues through exiting after
-    ''' the timer. On No the window's own close is cancelled too; ex, which the menus pass, is left
-    ''' as it is. The sender doubles as a delete flag. The settings-delete menu passes the Boolean
-    ''' True, whose text is "True". A close raised by the form passes the form instead.
+    ''' the timer. On No the window's own close is cancelled too; eMenuExit, which the menus pass, is
+    ''' left as it is. The sender doubles as a delete flag. The settings-delete menu passes the
+    ''' Boolean True, whose text is "True". A close raised by the form passes the form instead.
     ''' </summary>
     Private Sub Form1_FormClosing(ByVal IsSettingDeleteMode As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles MyBase.FormClosing
         If MsgBox("終了しますか？", MsgBoxStyle.YesNo, strName) = vbYes Then
@@ -148,13 +148,13 @@ Public Class Form1
             Call exiting()
             ' Keeps the form alive until exiting has waited and disposed the browsers.
             e.Cancel = True
-        ElseIf e IsNot ex Then
+        ElseIf e IsNot eMenuExit Then
             e.Cancel = True
         End If
     End Sub
 
     Private Sub 終了ToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 終了ToolStripMenuItem.Click, ToolStripMenuItem1.Click
-        Form1_FormClosing(sender, ex)
+        Form1_FormClosing(sender, eMenuExit)
     End Sub
 #End Region
 
@@ -822,7 +822,7 @@ Public Class Form1
     Private Sub 設定ファイルを削除するToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 設定ファイルを削除するToolStripMenuItem.Click
         MsgBox("設定ファイルの削除をする前にSimpleWebBrowserを終了してください")
         ' The Boolean True in the sender slot selects the delete mode in Form1_FormClosing.
-        Form1_FormClosing(True, ex)
+        Form1_FormClosing(True, eMenuExit)
     End Sub
 
     Private Sub 設定を今すぐ保存するToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 設定を今すぐ保存するToolStripMenuItem.Click
@@ -1333,7 +1333,7 @@ Public Class Form1
             Exit Sub
         End If
         MsgBox(strOld & "から" & strNew & "へ設定ファイルを移行するためにSimpleWebBrowserを終了します")
-        Form1_FormClosing(sender, ex)
+        Form1_FormClosing(sender, eMenuExit)
         If bolExit Then Run(strLoc, "Move", strOld, strNew)
         frmOldVer.Dispose()
     End Sub
