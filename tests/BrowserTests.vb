@@ -11,7 +11,7 @@ Public Class BrowserTests
     End Function
 
     <Fact>
-    Public Sub J02_AddressLoadsInSelectedTabUnlessSchemeIsRefused()
+    Public Sub AddressLoadsInSelectedTabUnlessSchemeIsRefused()
         Dim frm = Start()
         Dim url = Page("<html>a</html>")
         frm.PrtChkToolStripMenuItem.PerformClick()
@@ -30,7 +30,7 @@ Public Class BrowserTests
     End Sub
 
     <Fact>
-    Public Sub J03_BackForwardAndRefreshMoveInTheTabsHistory()
+    Public Sub BackForwardAndRefreshMoveInTheTabsHistory()
         Dim frm = Start()
         Dim a = Page("a"), b = Page("b")
         Go(frm, a)
@@ -48,7 +48,7 @@ Public Class BrowserTests
     End Sub
 
     <Fact>
-    Public Sub J04_AboutBlankBlanksOrRebuildsTheTab()
+    Public Sub AboutBlankBlanksOrRebuildsTheTab()
         Dim frm = Start()
         Go(frm, Page("a"))
         frm.TabPage1.Text = "Title"
@@ -68,7 +68,7 @@ Public Class BrowserTests
     End Sub
 
     <Fact>
-    Public Sub J05_ResetTabAfterWarningWaitsThenRebuilds()
+    Public Sub ResetTabAfterWarningWaitsThenRebuilds()
         Dim frm = Start()
         Go(frm, Page("a"))
         frm.AbDisposeToolStripMenuItem.PerformClick()
@@ -107,7 +107,7 @@ Public Class BrowserTests
     End Sub
 
     <Fact>
-    Public Sub J06_GoogleSearchGoesToTheSearchAddress()
+    Public Sub GoogleSearchGoesToTheSearchAddress()
         Dim frm = Start()
         frm.adr.Text = "mono"
         frm.butGSearch.PerformClick()
@@ -120,7 +120,7 @@ Public Class BrowserTests
     End Sub
 
     <Fact>
-    Public Sub J07_WindowsUpdateGoesToUpdateSite()
+    Public Sub WindowsUpdateGoesToUpdateSite()
         Dim frm = Start()
         frm.WindowsUpdateToolStripMenuItem.PerformClick()
         Assert.True(Loaded(frm.Label1, "http://update.microsoft.com"))
@@ -129,7 +129,7 @@ Public Class BrowserTests
     End Sub
 
     <Fact>
-    Public Sub J08_EachTabKeepsItsOwnAddress()
+    Public Sub EachTabKeepsItsOwnAddress()
         Dim frm = Start()
         Dim a = Page("a"), b = Page("b")
         Go(frm, a)
@@ -150,7 +150,7 @@ Public Class BrowserTests
     End Sub
 
     <Fact>
-    Public Sub J10_ProgressAndBusyCursorFollowTheLoadingTab()
+    Public Sub ProgressAndBusyCursorFollowTheLoadingTab()
         Dim frm = Start()
         Dim url = Page(New String("x"c, 100000))
         Dim seen As New List(Of String)
@@ -208,7 +208,7 @@ Public Class BrowserTests
     End Function
 
     <Fact>
-    Public Sub J11_PopupBlockCancelsNewWindowAndShowsNotice()
+    Public Sub PopupBlockCancelsNewWindowAndShowsNotice()
         Dim frm = Start()
         Dim url = Page("<script>window.open('x.html')</script>")
         Dim cancels As New List(Of Boolean)
@@ -241,7 +241,7 @@ Public Class BrowserTests
     End Sub
 
     <Fact>
-    Public Sub J13_AddBookmarkOnUsedTabOnly()
+    Public Sub AddBookmarkOnUsedTabOnly()
         Dim frm = Start()
         Answer(DialogResult.Cancel)
         frm.ブックマークに追加ToolStripMenuItem.PerformClick()
@@ -284,7 +284,7 @@ Public Class BrowserTests
     End Function
 
     <Fact>
-    Public Sub J14_OpenBookmarkInSelectedTab()
+    Public Sub OpenBookmarkInSelectedTab()
         Dim a = Page("a"), b = Page("b")
         Dim frm = WithBookmarks(a, b)
         frm.ToolStripComboBox1.SelectedIndex = 1
@@ -295,7 +295,7 @@ Public Class BrowserTests
     End Sub
 
     <Fact>
-    Public Sub J15_DeleteBookmarkAfterConfirmation()
+    Public Sub DeleteBookmarkAfterConfirmation()
         Dim frm = WithBookmarks(Page("a"), Page("b"))
         frm.ToolStripComboBox1.SelectedIndex = 0
         Answer(DialogResult.No)
@@ -313,7 +313,7 @@ Public Class BrowserTests
     End Sub
 
     <Fact>
-    Public Sub J20_InternetOptionsAsksRundll32ForTheControlPanel()
+    Public Sub InternetOptionsAsksRundll32ForTheControlPanel()
         Dim stub = Script("rundll32.exe")
         Dim path0 = Environment.GetEnvironmentVariable("PATH")
         Environment.SetEnvironmentVariable("PATH", Path.GetDirectoryName(stub) & ":" & path0)

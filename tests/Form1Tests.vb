@@ -8,7 +8,7 @@ Public Class Form1Tests
     End Function
 
     <Fact>
-    Public Sub J01_StartsWithDefaultsWithoutSettingsFile()
+    Public Sub StartsWithDefaultsWithoutSettingsFile()
         Dim frm = Start()
         Assert.Equal(New Drawing.Size(720, 480), frm.Size)
         Assert.Equal(FormWindowState.Normal, frm.WindowState)
@@ -22,7 +22,7 @@ Public Class Form1Tests
     End Sub
 
     <Fact>
-    Public Sub J01_RestoresSavedBookmarksOptionsAndBounds()
+    Public Sub RestoresSavedBookmarksOptionsAndBounds()
         Start().Dispose()
         Dim st = Saved()
         st.setBMName = New StringCollection From {"one", "two"}
@@ -45,7 +45,7 @@ Public Class Form1Tests
     End Sub
 
     <Fact>
-    Public Sub J16_EmptyBookmarkListShowsPlaceholderWhileOpen()
+    Public Sub EmptyBookmarkListShowsPlaceholderWhileOpen()
         Dim frm = Start()
         Dim cb = frm.ToolStripComboBox1.ComboBox
         cb.DroppedDown = True
@@ -58,7 +58,7 @@ Public Class Form1Tests
     End Sub
 
     <Fact>
-    Public Sub J17_SaveNowKeepsOptionsForTheNextStart()
+    Public Sub SaveNowKeepsOptionsForTheNextStart()
         Dim frm = Start()
         frm.AbDisposeToolStripMenuItem.PerformClick()
         frm.ポップアップブロックを利用するToolStripMenuItem.PerformClick()
@@ -74,7 +74,7 @@ Public Class Form1Tests
     End Sub
 
     <Fact>
-    Public Sub J18_VersionInfoShowsVersionPathsAndMemory()
+    Public Sub VersionInfoShowsVersionPathsAndMemory()
         Dim frm = Start()
         Dim labels As New List(Of String)
         Answer(DialogResult.OK, Sub(f) labels.AddRange(From i In Enumerable.Range(1, 8) Select f.Controls("Label" & i).Text))
@@ -91,7 +91,7 @@ Public Class Form1Tests
     End Sub
 
     <Fact>
-    Public Sub J19_PageInfoShowsEachTabFromSharedFields()
+    Public Sub PageInfoShowsEachTabFromSharedFields()
         Dim frm = Start()
         Form1.bolInstInit3 = False
         Form1.wb3title = "Third"
@@ -105,7 +105,7 @@ Public Class Form1Tests
     End Sub
 
     <Fact>
-    Public Sub J21_ExitYesWaitsThenSavesBoundsAndEnds()
+    Public Sub ExitYesWaitsThenSavesBoundsAndEnds()
         Dim frm = Start()
         frm.Size = New Drawing.Size(810, 610)
         frm.DesktopLocation = New Drawing.Point(50, 60)
@@ -119,7 +119,7 @@ Public Class Form1Tests
     End Sub
 
     <Fact>
-    Public Sub J21_ExitNoFromMenuOrCloseBoxKeepsWindow()
+    Public Sub ExitNoFromMenuOrCloseBoxKeepsWindow()
         Dim frm = Start()
         Answer(DialogResult.No)
         frm.ToolStripMenuItem1.PerformClick()

@@ -15,7 +15,7 @@ Public Class ModuleTests
     End Function
 
     <Fact>
-    Public Sub J22_DeleteSettingsRemovesTheFolderOnlyAfterYes()
+    Public Sub DeleteSettingsRemovesTheFolderOnlyAfterYes()
         Dim frm = Start()
         Versions("1")
         Answer(DialogResult.OK)
@@ -35,7 +35,7 @@ Public Class ModuleTests
     End Sub
 
     <Fact>
-    Public Sub J23_MigrateFromTheMenuCopiesTheOldVersionsSettings()
+    Public Sub MigrateFromTheMenuCopiesTheOldVersionsSettings()
         Dim frm = Start()
         Dim dirT = Versions("1.0.0.0", "2.0.0.0")
         Directory.CreateDirectory(Path.Combine(ConfDir, "SimpleWebBrowser.exe_Url_other", "2.0.0.0"))
@@ -52,7 +52,7 @@ Public Class ModuleTests
     End Sub
 
     <Fact>
-    Public Sub J23_NothingChangesOnCancel_ANewVersionGetsTheSettings()
+    Public Sub MigrateChangesNothingOnCancel_ANewVersionGetsTheSettings()
         Dim frm = Start()
         Dim dirT = Versions("1", "2")
         Answer(DialogResult.Cancel)
@@ -79,7 +79,7 @@ Public Class ModuleTests
     End Sub
 
     <Fact>
-    Public Sub J24_LaunchStartsTheProgramOnlyAfterYes()
+    Public Sub LaunchStartsTheProgramOnlyAfterYes()
         Dim exe = Script("SimpleWebBrowser.exe")
         Shown.Clear()
         Answer(DialogResult.No)
